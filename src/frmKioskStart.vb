@@ -25,7 +25,7 @@ Public Class frmKioskStart
 
 		For Each f As FontFamily In fonts.Families
 
-			If f.Name.Equals("나눔스퀘어") Then
+			If f.Name.Equals("나눔스퀘어") OrElse f.Name.Equals("NanumSquare") Then
 				bFind = True
 			End If
 		Next

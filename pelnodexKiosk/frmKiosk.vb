@@ -1,0 +1,2 @@
+Public Class frmKiosk
+End Class
