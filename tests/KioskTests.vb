@@ -2,8 +2,10 @@ Public Class KioskTests
 	Shared ReadOnly ComName As String = Environment.MachineName
 
 	Private Shared Sub Exec(ByVal Sql As String, ByVal Com As String, Optional ByVal Mode As String = "")
-		Bootstrapper.Initialize()
-		DbConLoad(True)
+		If myCon Is Nothing Then
+			Bootstrapper.Initialize()
+			DbConLoad(True)
+		End If
 		Using cmd As New MySqlCommand(Sql, myCon)
 			cmd.Parameters.AddWithValue("@c", Com)
 			cmd.Parameters.AddWithValue("@m", Mode)
