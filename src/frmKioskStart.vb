@@ -31,7 +31,7 @@ Public Class frmKioskStart
 		Next
 
 		If bFind = False Then
-			installFont("나눔스퀘어")
+			If installFont("나눔스퀘어") Then Exit Sub
 		End If
 
 
@@ -61,7 +61,7 @@ Public Class frmKioskStart
 		Dim dt As DataTable = My_SELECT(myCon, Sql, WSREC.DBDir)
 
 		If dt.Rows.Count <> 0 Then
-			ComSearch = CStr(dt.Rows(0).Item("KioskEtc5"))
+			ComSearch = dt.Rows(0).Item("KioskEtc5").ToString()
 		Else
 			' A computer with no kiosk row gets mode "0", the full kiosk.
 			ComSearch = "0"
@@ -99,6 +99,7 @@ Public Class frmKioskStart
 
 
 		'폰트가 제대로 설치됐으면 True반환 아니면 False 반환
+		If Not FontCount Then Return False
 		Application.Exit()
 		Thread.Sleep(1000)
 

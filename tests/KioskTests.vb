@@ -27,11 +27,14 @@ Public Class KioskTests
 			psi.EnvironmentVariables("HOME") = Home
 			psi.EnvironmentVariables("FONTCONFIG_FILE") = Path.Combine(Home, "fonts.conf")
 			psi.EnvironmentVariables.Remove("XDG_DATA_HOME")
+			' The first process's calls into the kiosk library go to Home/trace.
+			psi.Arguments = String.Format("-c ""exec mono --trace=N:pelnodexKiosk {0} >{1}/trace""", psi.Arguments, Home)
+			psi.FileName = "sh"
 		End If
 		Dim p As Process = Process.Start(psi)
 		Try
-			' After a font install the first process restarts the program and ends.
-			If Home IsNot Nothing AndAlso Not p.WaitForExit(30000) Then Return ""
+			' After a font install the first process restarts the program and ends without a kiosk.
+			If Home IsNot Nothing AndAlso p.WaitForExit(10000) AndAlso File.ReadAllText(Path.Combine(Home, "trace")).Contains("KioskShow") Then Return ""
 			For i As Integer = 1 To 60
 				Threading.Thread.Sleep(500)
 				Dim line As String = Windows().Split(vbLf).FirstOrDefault(Function(l) l.Contains("""" & ComName & """: ("))
@@ -55,11 +58,15 @@ Public Class KioskTests
 		Assert.Contains("""수납""", tree)
 	End Sub
 
-	<Fact>
-	Sub MissingFontIsInstalledAndProgramRestarts()
+	' A font folder that can't be made (a file stands at ~/.local) fails the install: no restart.
+	<Theory>
+	<InlineData(True)>
+	<InlineData(False)>
+	Sub MissingFontIsInstalledAndProgramRestartsOnce(ByVal Writable As Boolean)
 		Dim Home As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+		If Not Writable Then File.WriteAllText(Path.Combine(Home, ".local"), "")
 		Assert.NotEqual("", StartKiosk(Home))
-		Assert.Equal(8, Directory.GetFiles(Path.Combine(Home, ".local/share/fonts"), "NanumSquare*.ttf").Length)
+		If Writable Then Assert.Equal(8, Directory.GetFiles(Path.Combine(Home, ".local/share/fonts"), "NanumSquare*.ttf").Length)
 	End Sub
 
 	<Fact>
