@@ -15,7 +15,7 @@ Public Class clsKiosk
 		ShowKiosk(ComName, False, True)
 	End Sub
 
-	' Modeless, so that the launcher's restart after a font install still ends the old process.
+	' Modeless: Load returns and the launcher's message loop keeps the window open.
 	Private Sub ShowKiosk(ByVal ComName As String, ByVal bJupsu As Boolean, ByVal bSunap As Boolean)
 		Dim frm As New frmKiosk
 		frm.Text = ComName
