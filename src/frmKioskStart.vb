@@ -68,45 +68,44 @@ Public Class frmKioskStart
 		End If
 	End Function
 
-	Function installFont(ByVal FileName As String) As Boolean
-		Dim A As Boolean
+	Function installFont(ByVal FontName As String) As Boolean
 		Dim Source As String
 
 		Source = BasePath & "\font\NanumSquareB.ttf"
-		A = AddFontResource(Source)
+		AddFontResource(Source)
 
 		Source = BasePath & "\font\NanumSquareEB.ttf"
-		A = AddFontResource(Source)
+		AddFontResource(Source)
 
 		Source = BasePath & "\font\NanumSquareL.ttf"
-		A = AddFontResource(Source)
+		AddFontResource(Source)
 
 		Source = BasePath & "\font\NanumSquareR.ttf"
-		A = AddFontResource(Source)
+		AddFontResource(Source)
 
 
 		Source = BasePath & "\font\NanumSquareRoundB.ttf"
-		A = AddFontResource(Source)
+		AddFontResource(Source)
 
 		Source = BasePath & "\font\NanumSquareRoundEB.ttf"
-		A = AddFontResource(Source)
+		AddFontResource(Source)
 
 		Source = BasePath & "\font\NanumSquareRoundL.ttf"
-		A = AddFontResource(Source)
+		AddFontResource(Source)
 
 		Source = BasePath & "\font\NanumSquareRoundR.ttf"
-		Dim FontCount As Boolean = AddFontResource(Source)
+		Dim bInstalled As Boolean = AddFontResource(Source)
 
 
 		'폰트가 제대로 설치됐으면 True반환 아니면 False 반환
-		If Not FontCount Then Return False
+		If Not bInstalled Then Return False
 		Application.Exit()
 		Thread.Sleep(1000)
 
 		' Restarting makes the new process enumerate the fonts just added, so the search above
 		' finds the family and the install does not repeat.
 		Application.Restart()
-		Return FontCount
+		Return bInstalled
 
 	End Function
 End Class
