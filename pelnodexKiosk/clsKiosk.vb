@@ -11,7 +11,7 @@ Public Class clsKiosk
 	End Sub
 
 	' 수납만
-	Public Sub OnlySunapKioskSHow(ByVal user As clsVarSetup.userRecord, ByVal ComName As String)
+	Public Sub OnlySunapKioskShow(ByVal user As clsVarSetup.userRecord, ByVal ComName As String)
 		ShowKiosk(ComName, False, True)
 	End Sub
 

@@ -45,7 +45,7 @@ Public Class frmKioskStart
 		Select Case ComSearch(ComName)
 			Case "0" : Call voKiosk.KioskShow(a_user, ComName)
 			Case "1" : Call voKiosk.OnlyJupsuKioskShow(a_user, ComName)
-			Case "2" : Call voKiosk.OnlySunapKioskSHow(a_user, ComName)
+			Case "2" : Call voKiosk.OnlySunapKioskShow(a_user, ComName)
 			Case Else : Call voKiosk.KioskShow(a_user, ComName)
 		End Select
 
