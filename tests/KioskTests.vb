@@ -87,7 +87,7 @@ Public Class KioskTests
 			Assert.Equal("2", frm.ComSearch("a\b'c"))
 			Assert.Equal("0", frm.ComSearch("no-row"))
 		Finally
-			Exec("DELETE FROM kiosk WHERE KioskCom IN (@c, 'a\\b''c')", "test-1")
+			Exec("DELETE FROM kiosk WHERE KioskCom IN (@c, @m)", "test-1", "a\b'c")
 		End Try
 	End Sub
 
